@@ -371,18 +371,18 @@ Public Class Form1
     End Sub
 
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As CancelEventArgs) Handles OpenFileDialog1.FileOk
-        Dim pattern_path As String = "^(.+)\\([^\\]+)$"
+        Dim pattern_path As String = "^(.+[\\/])([^\\/]+)$"
         Dim pattern_file As String = "^(.+)\.(.+)$"
 
         If Regex.IsMatch(sender.filename, pattern_path) = True Then
 
             Dim m As Match = Regex.Match(sender.filename, pattern_path)
-            ' The greedy first group splits at the last backslash, so "C:\logs\HELL.adi" gives
-            ' path "C:\logs\" and name "HELL.adi". The trailing backslash is kept because callers
-            ' join path and name with plain concatenation.
-            ADIFFilePath = m.Groups(1).ToString + "\"
+            ' The greedy first group splits at the last backslash or slash, so "C:\logs\HELL.adi" gives
+            ' path "C:\logs\" and name "HELL.adi", and "/logs/HELL.adi" gives "/logs/". The trailing
+            ' separator is kept because callers join path and name with plain concatenation.
+            ADIFFilePath = m.Groups(1).ToString
             ADIFFileName = m.Groups(2).ToString
-            Me.Text = DefaultAppName + String.Format(" ---> {0}\{1}", ADIFFilePath, ADIFFileName)
+            Me.Text = DefaultAppName + String.Format(" ---> {0}{1}", ADIFFilePath, ADIFFileName)
 
             If Not FileWatcher Is Nothing Then
                 RemoveHandler FileWatcher.SizeChanged, Sub()
