@@ -22,9 +22,9 @@ Public Class QTCSend
 
     Public Sub Save_QTC()
         ' Date and time in UTC with a trailing space each, as Form1 writes them for a received series.
-        Dim Now As Date = Date.UtcNow
-        QTC.QDate = Now.ToString("yyyy-MM-dd ")
-        QTC.QTime = Now.ToString("HHmm ")
+        Dim UtcNow As Date = Date.UtcNow
+        QTC.QDate = UtcNow.ToString("yyyy-MM-dd ")
+        QTC.QTime = UtcNow.ToString("HHmm ")
         QTCCheck.Append(FileName, QTC)
     End Sub
 End Class
