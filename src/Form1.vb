@@ -355,8 +355,12 @@ Public Class Form1
         ' Rereading after the save lets the received series appear in the exchanged list.
         ADIFReadAgain(False)
 
+        ' Only the input boxes are cleared; the header captions and row numbers stay.
         For Each obj_c In Me.FlowP.Controls
-            obj_c.text = ""
+            Select Case obj_c.tag
+                Case "UTC", "Callsign", "QSONumber"
+                    obj_c.text = ""
+            End Select
         Next
 
         Me.TextBox_QTC_Counter.Text = ""
