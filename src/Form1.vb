@@ -404,7 +404,7 @@ Public Class Form1
                 ' "my.log.QTC". The QTC side file always sits in the same folder as the ADIF log.
                 FileNameQTC = m.Groups(1).ToString + ".QTC"
             Else
-                FileNameQTC = FileNameQTC + ".QTC"
+                FileNameQTC = ADIFFileName + ".QTC"
             End If
             Me.GroupBox2.Text = GroupBox2.Tag & String.Format(" ---> {0}", FileNameQTC)
             ADIFReadAgain(False)
