@@ -8,6 +8,10 @@ Public Class Form1
     Private TextBox_QSONumber As TextBox = New TextBox
     Private TextBox_Number As TextBox = New TextBox
     Private FileWatcher As FileWatcher
+    ' One handler instance, so RemoveHandler detaches the very delegate that AddHandler attached.
+    Private FileWatcher_SizeChanged As FileWatcher.SizeChangedEventHandler = Sub()
+                                                                               ADIFReadAgain()
+                                                                           End Sub
     Private ADIF_Read As ADIF_Read
     Private QTCCheck As QTCCheck
     Private QTCSend As QTCSend
@@ -389,14 +393,10 @@ Public Class Form1
             Me.Text = DefaultAppName + String.Format(" ---> {0}{1}", ADIFFilePath, ADIFFileName)
 
             If Not FileWatcher Is Nothing Then
-                RemoveHandler FileWatcher.SizeChanged, Sub()
-                                                           ADIFReadAgain()
-                                                       End Sub
+                RemoveHandler FileWatcher.SizeChanged, FileWatcher_SizeChanged
             End If
             FileWatcher = New FileWatcher(ADIFFilePath, ADIFFileName)
-            AddHandler FileWatcher.SizeChanged, Sub()
-                                                    ADIFReadAgain()
-                                                End Sub
+            AddHandler FileWatcher.SizeChanged, FileWatcher_SizeChanged
 
             If Regex.IsMatch(ADIFFileName, pattern_file) = True Then
                 m = Regex.Match(ADIFFileName, pattern_file)
