@@ -73,13 +73,13 @@ Public Class Form1
         )
 
         Dim NewQSO As Integer = 0
-        For Each _l In Me.QTCCheck.Logbook
+        For Each _QSO In Me.QTCCheck.Logbook
             ' A QSO with no QTC has not been passed on in any series yet, and only these are
             ' listed and counted.
-            If _l.QTC Is Nothing Then
+            If _QSO.QTC Is Nothing Then
                 NewQSO += 1
                 Me.RichTextBox_QSOs.Invoke(Sub()
-                                               Me.RichTextBox_QSOs.AppendText(String.Format("{0} {1,-10} {2}{3}", _l.Time_On, _l.Callsign, _l.SRX, vbCrLf))
+                                               Me.RichTextBox_QSOs.AppendText(String.Format("{0} {1,-10} {2}{3}", _QSO.Time_On, _QSO.Callsign, _QSO.SRX, vbCrLf))
                                            End Sub
                 )
             End If
@@ -102,15 +102,15 @@ Public Class Form1
                                    End Sub
             )
 
-        For Each _l As QTC_Data In QTCCheck.QTC
+        For Each _QTC As QTC_Data In QTCCheck.QTC
             Me.RichTextBox_QTCs.Invoke(Sub()
-                                           If _l.QTC_send Then
+                                           If _QTC.QTC_send Then
                                                ' Format index 0 (QDate) is not referenced, so each
                                                ' line shows only the time. For example: "TX: 1432
                                                ' 3/10 DL1ABC".
-                                               RichTextBox_QTCs.AppendText(String.Format("TX: {1} {2,2}/{3,2} {4}{5}", _l.QDate, _l.QTime, _l.Counter, _l.Total, _l.ReceivedBy, vbCrLf))
+                                               RichTextBox_QTCs.AppendText(String.Format("TX: {1} {2,2}/{3,2} {4}{5}", _QTC.QDate, _QTC.QTime, _QTC.Counter, _QTC.Total, _QTC.ReceivedBy, vbCrLf))
                                            Else
-                                               RichTextBox_QTCs.AppendText(String.Format("RX: {1} {2,2}/{3,2} {4}{5}", _l.QDate, _l.QTime, _l.Counter, _l.Total, _l.SendBy, vbCrLf))
+                                               RichTextBox_QTCs.AppendText(String.Format("RX: {1} {2,2}/{3,2} {4}{5}", _QTC.QDate, _QTC.QTime, _QTC.Counter, _QTC.Total, _QTC.SendBy, vbCrLf))
                                            End If
                                        End Sub
                 )
@@ -204,7 +204,7 @@ Public Class Form1
         Me.FlowP.Tag = ""
         Me.FlowP.Location = New Point(180, 360)
 
-        For _i2 As Integer = 1 To 2
+        For _Group As Integer = 1 To 2
             TextBox_Number = New TextBox
             With Me.TextBox_Number
                 .Anchor = AnchorStyles.Left
@@ -254,14 +254,14 @@ Public Class Form1
                 .TabStop = False
             End With
             Me.FlowP.Controls.Add(TextBox_QSONumber)
-        Next _i2
+        Next _Group
 
-        For _i1 As Integer = 1 To 10
+        For _Row As Integer = 1 To 10
 
             TextBox_Number = New TextBox
             With Me.TextBox_Number
                 .Anchor = AnchorStyles.Left
-                .Text = _i1
+                .Text = _Row
                 .Height = 22
                 .Width = 30
                 .RightToLeft = RightToLeft.Yes
@@ -279,7 +279,7 @@ Public Class Form1
                 .Width = 44
                 .RightToLeft = RightToLeft.No
                 ' All three input boxes of a row share one TabIndex. For example, row 3 gives 131.
-                .TabIndex = 100 + _i1 * 10 + 1
+                .TabIndex = 100 + _Row * 10 + 1
                 .Tag = "UTC"
             End With
             Me.FlowP.Controls.Add(TextBox_UTC)
@@ -291,7 +291,7 @@ Public Class Form1
                 .Height = 22
                 .Width = 110
                 .RightToLeft = RightToLeft.No
-                .TabIndex = 100 + _i1 * 10 + 1
+                .TabIndex = 100 + _Row * 10 + 1
                 .Tag = "Callsign"
                 .CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
             End With
@@ -304,12 +304,12 @@ Public Class Form1
                 .Height = 22
                 .Width = 44
                 .RightToLeft = RightToLeft.No
-                .TabIndex = 100 + _i1 * 10 + 1
+                .TabIndex = 100 + _Row * 10 + 1
                 .Tag = "QSONumber"
             End With
             Me.FlowP.Controls.Add(TextBox_QSONumber)
 
-        Next _i1
+        Next _Row
 
         Me.Controls.Add(Me.FlowP)
     End Sub
