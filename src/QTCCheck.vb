@@ -12,12 +12,12 @@ Public Class QTCCheck
 
         If IO.File.Exists(FileName) Then
             For Each _Line As String In IO.File.ReadAllLines(FileName)
-                Dim _f() As String = _Line.Split(";"c)
-                If _f(0) = "QTC" Then
-                    QTC.Add(New QTC_Data With {.QTC_send = _f(1) = "TX", .SendBy = _f(2), .ReceivedBy = _f(3), .Band = _f(4),
-                                               .QDate = _f(5), .QTime = _f(6), .Counter = _f(7), .Total = _f(8)})
-                ElseIf _f(0) = "QSO" Then
-                    QTC.Last.QTCs.Add(New QSO_Data With {.Time_On = _f(1), .Callsign = _f(2), .SRX = _f(3), .Mode = _f(4)})
+                Dim _Fields() As String = _Line.Split(";"c)
+                If _Fields(0) = "QTC" Then
+                    QTC.Add(New QTC_Data With {.QTC_send = _Fields(1) = "TX", .SendBy = _Fields(2), .ReceivedBy = _Fields(3), .Band = _Fields(4),
+                                               .QDate = _Fields(5), .QTime = _Fields(6), .Counter = _Fields(7), .Total = _Fields(8)})
+                ElseIf _Fields(0) = "QSO" Then
+                    QTC.Last.QTCs.Add(New QSO_Data With {.Time_On = _Fields(1), .Callsign = _Fields(2), .SRX = _Fields(3), .Mode = _Fields(4)})
                 End If
             Next
         End If
